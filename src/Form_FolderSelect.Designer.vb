@@ -50,7 +50,7 @@ Partial Class Form_FolderSelect
         'Form_FolderSelect
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(192.0!, 192.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.AutoScroll = True
         Me.ClientSize = New System.Drawing.Size(480, 536)
         Me.Controls.Add(Me.TreeView1)

@@ -18,7 +18,7 @@ Partial Public Class Form_Main
         '
         ' setting constants
         '
-        strTmp = Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase
+        strTmp = Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
         strTmp = strTmp.Substring(0, strTmp.LastIndexOf("\"))
         strListFile = "NX4.RAT"
         strListPath = strTmp & "\list"

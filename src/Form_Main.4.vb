@@ -463,7 +463,7 @@ Partial Public Class Form_Main
         Dim wk01 As String
 
         myExePath = _
-            System.Reflection.Assembly.GetExecutingAssembly().Location
+            System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
         Path = myExePath.Substring(0, myExePath.LastIndexOf("\"))
         file_name = Path & "\" & "pGear.ini"
         ' Without the file every setting keeps its current value.
@@ -522,7 +522,7 @@ Partial Public Class Form_Main
         Dim wk00() As String
         Dim ii, jj As Integer
 
-        myExePath = System.Reflection.Assembly.GetExecutingAssembly().Location
+        myExePath = System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
 
         Path = myExePath.Substring(0, myExePath.LastIndexOf("\"))
 

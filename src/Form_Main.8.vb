@@ -4,10 +4,6 @@ Imports System.ComponentModel
 Partial Public Class Form_Main
     Inherits System.Windows.Forms.Form
 
-    <DllImportAttribute("CoreDll.dll")> _
-    Private Shared Function ImmSetOpenStatus(ByVal himc As IntPtr, ByVal b As Boolean) As Boolean
-    End Function
-
     Private Structure Combi
         Implements IComparable
 

@@ -1181,7 +1181,6 @@ Partial Class Form_Main
         Me.TrackBar1.Size = New System.Drawing.Size(380, 58)
         Me.TrackBar1.TabIndex = 46
         Me.TrackBar1.TickFrequency = 10
-        Me.TrackBar1.Value = 50
         '
         'Pan_Graph
         '
@@ -1252,7 +1251,7 @@ Partial Class Form_Main
         'Form_Main
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(192.0!, 192.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
         Me.ClientSize = New System.Drawing.Size(480, 536)
         Me.Controls.Add(Me.Pan_Button)

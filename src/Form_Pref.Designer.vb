@@ -334,7 +334,7 @@ Partial Class Form_Pref
         'Form_Pref
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(192.0!, 192.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(480, 536)
         Me.Controls.Add(Me.PanPref)
         Me.Controls.Add(Me.PanVer)

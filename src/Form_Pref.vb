@@ -39,9 +39,9 @@ Public Class Form_Pref
             End If
 
             Dim strMe As String
-            ' The ini file is written in the executable's folder, the part of CodeBase before its
+            ' The ini file is written in the executable's folder, the part of its path before the
             ' last backslash.
-            strMe = System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase
+            strMe = System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
             Dim strCurrentDir As String
             strCurrentDir = strMe.Substring(0, strMe.LastIndexOf("\"))
 
@@ -161,7 +161,7 @@ Public Class Form_Pref
             OpenFileDialog1.InitialDirectory = Module1.strListPath
         Else
             OpenFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName _
-                    (System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+                    (System.Reflection.Assembly.GetExecutingAssembly().Location)
         End If
 
         OpenFileDialog1.FileName = Nothing
