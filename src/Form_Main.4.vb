@@ -143,6 +143,8 @@ Partial Public Class Form_Main
         ' Steps are 4 * 2^ii. Up to ii 6 the run covers 508 px, and up to ii 7 it covers 1020 px.
         Dim intMaxStep As Integer = 6
         If blLandscape = True Then intMaxStep = 7
+        ' PB_Graph shares these handlers; without candidate pages there is nothing to slide.
+        If pbSelectGraphs Is Nothing Then Return
         'pbSelectのindex取得
         For intIndex = 0 To pbSelectGraphs.Count - 1
             If sender Is pbSelectGraphs(intIndex) Then

@@ -316,8 +316,9 @@ Handles CB_Final.SelectedIndexChanged
                     mnuDataSaveAs.Enabled = False
                     mnuDataBeam.Enabled = False
                 Else
-                    CB_Gear(3).BackColor = colorCB(3)
-                    CB_Gear(4).BackColor = colorCB(4)
+                    ' Only the red is taken back; a yellow set just above stays.
+                    If CB_Gear(3).BackColor = Color.Red Then CB_Gear(3).BackColor = colorCB(3)
+                    If CB_Gear(4).BackColor = Color.Red Then CB_Gear(4).BackColor = colorCB(4)
                     mnuDataSaveAs.Enabled = True
                     mnuDataBeam.Enabled = True
                 End If
@@ -653,7 +654,7 @@ Handles mnuVerInfo.Click
     End Sub
 
     Private Sub Pan_ShiftNe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
- Handles Pan_ShiftNe.Click
+ Handles Pan_ShiftNe.Click, lbShiftNe.Click
         lbTarget = lbShiftNe
         ' The track bar counts in hundreds: 8000 gives 80. CInt rounds halves to even, so 8050
         ' also gives 80. The result must lie within the track bar's range.
@@ -670,7 +671,7 @@ Handles mnuVerInfo.Click
     End Sub
 
     Private Sub Pan_CheckNe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
-Handles Pan_CheckNe.Click
+Handles Pan_CheckNe.Click, lbCheckNe.Click
         lbTarget = lbCheckNe
         TrackBar1.Value = CInt(intCheckNe / 100)
         btTBOK.BackColor = Color.Blue
