@@ -223,10 +223,6 @@ Partial Public Class Form_Main
             Graphic_Plan(pbSPlan, 0)
 
         Next i
-        fontSmall.Dispose()
-        fontMedium.Dispose()
-        fontBig.Dispose()
-        fontBigger.Dispose()
 
 
         ' The loop above left the last page's plan as the current one, so the plan saved at the

@@ -17,6 +17,16 @@ Public MustInherit Class FormTest
     ''' <summary>Called with each Form_Pref or Form_FolderSelect that opens.</summary>
     Protected OnForm As Action(Of Form)
     Private ReadOnly answered As New HashSet(Of Form)
+    ''' <summary>Exceptions thrown while a control handled a message, such as a paint.</summary>
+    Private ReadOnly errors As New List(Of Exception)
+
+    Public Sub New()
+        AddHandler Application.ThreadException, AddressOf Caught
+    End Sub
+
+    Private Sub Caught(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        errors.Add(e.Exception)
+    End Sub
 
     Protected Function Start() As Form_Main
         Dim f As Form_Main = Global.PocketGearGear.My.MyProject.Forms.Form_Main
@@ -78,5 +88,7 @@ Public MustInherit Class FormTest
         For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
             o.Dispose()
         Next
+        RemoveHandler Application.ThreadException, AddressOf Caught
+        If errors.Count > 0 Then Throw errors(0)
     End Sub
 End Class
