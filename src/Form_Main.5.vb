@@ -363,7 +363,6 @@ NEXTREADLINE:
             menu = New MenuItem
             menu.Text = "-"
             mnuList.MenuItems.Add(menu)
-            menu.Dispose()
             menu = Nothing
 
             For i = 0 To strBuf.Count - 1
@@ -376,7 +375,6 @@ NEXTREADLINE:
                     If UCase(strMachine) = strBuf(i) Then menu.Checked = True
                     mnuList.MenuItems.Add(menu)
                     AddHandler menu.Click, AddressOf mnuListList_Click
-                    menu.Dispose()
                     menu = Nothing
                 End If
             Next

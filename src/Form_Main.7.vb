@@ -509,6 +509,8 @@ Handles mnuOpenList.Click
 
         If result = DialogResult.OK Then
             LoadList()
+            ' A list that failed to load has ended the program; there is nothing to calculate.
+            If Not blListLoaded Then Return
             ' A new ratio list changes both rows, 0 and 1, so both are recalculated.
             For i As Integer = 0 To 1
                 For j As Integer = 1 To 6
@@ -634,10 +636,14 @@ Handles mnuVerInfo.Click
     Private Sub mnuListList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
 
-        ' The menu text, lowercased, names the list file; an item "Std" loads strListPath\std.rat.
-        OpenFileDialog1.FileName = strListPath & "\" & LCase(CType(sender, MenuItem).Text) & ".rat"
+        ' The menu text names the list file, whatever the case of its name on disk: an item "STD"
+        ' loads strListPath\std.rat or STD.RAT.
+        For Each strFileName As String In Directory.GetFiles(strListPath)
+            If UCase(Path.GetFileName(strFileName)) = CType(sender, MenuItem).Text & ".RAT" Then OpenFileDialog1.FileName = strFileName
+        Next
 
         LoadList()
+        If Not blListLoaded Then Return
         Dim i As Integer
         For j As Integer = 0 To 1
             For i = 1 To 6

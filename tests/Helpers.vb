@@ -35,7 +35,11 @@ Public MustInherit Class FormTest
     End Function
 
     Protected Shared Function Field(ByVal target As Object, ByVal name As String) As Object
-        Return target.GetType().GetField(name, Members).GetValue(target)
+        Dim t = target.GetType()
+        Do While t.GetField(name, Members) Is Nothing
+            t = t.BaseType
+        Loop
+        Return t.GetField(name, Members).GetValue(target)
     End Function
 
     Protected Shared Function Handler(ByVal target As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
@@ -53,6 +57,7 @@ Public MustInherit Class FormTest
     ''' <summary>Runs action, answering every dialog it opens, and returns the messages shown.</summary>
     Protected Function Answering(ByVal action As Action) As List(Of String)
         Messages.Clear()
+        answered.Clear()
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, AddressOf Answer
         t.Start()
@@ -66,6 +71,8 @@ Public MustInherit Class FormTest
     End Function
 
     Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+        ' A dialog object may be shown again once it has closed.
+        answered.RemoveWhere(Function(o) Not o.Visible)
         For Each o As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Not o.Visible OrElse Not answered.Add(o) Then Continue For
             Select Case o.GetType().Name
@@ -77,9 +84,10 @@ Public MustInherit Class FormTest
                     Dim path As String = Paths.Dequeue()
                     If path Is Nothing Then o.Close() : Continue For
                     CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = path
-                    CType(Field(dialog, "openSaveButton"), Button).PerformClick()
+                    o.BeginInvoke(New Action(AddressOf CType(Field(dialog, "openSaveButton"), Button).PerformClick))
                 Case "Form_Pref", "Form_FolderSelect"
-                    OnForm(o)
+                    ' Run after this tick, so that the dialogs the form opens are answered too.
+                    o.BeginInvoke(OnForm, o)
             End Select
         Next
     End Sub
