@@ -173,7 +173,7 @@ Public Class Form_Pref
 
         If DR = Windows.Forms.DialogResult.OK Then
             ' The folder is set before the file name so the file check sees the new folder.
-            tbListPath.Text = System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName)
+            tbListPath.Text = System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName).Replace("/", "\")
             tbListFile.Text = System.IO.Path.GetFileName(OpenFileDialog1.FileName)
             ' Called directly because the TextChanged event does not fire when the same file name
             ' is chosen from a new folder, so the pink mark would otherwise reflect the old

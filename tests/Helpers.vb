@@ -81,13 +81,21 @@ Public MustInherit Class FormTest
                     o.Close()
                 Case "DialogForm"
                     Dim dialog As Object = Field(o, "owner")
-                    Dim path As String = Paths.Dequeue()
+                    Dim path As String = If(Paths.Count > 0, Paths.Dequeue(), Nothing)
                     If path Is Nothing Then o.Close() : Continue For
                     CType(Field(dialog, "fileNameComboBox"), ComboBox).Text = path
                     o.BeginInvoke(New Action(AddressOf CType(Field(dialog, "openSaveButton"), Button).PerformClick))
                 Case "Form_Pref", "Form_FolderSelect"
-                    ' Run after this tick, so that the dialogs the form opens are answered too.
-                    o.BeginInvoke(OnForm, o)
+                    ' Run after this tick, so that the dialogs the form opens are answered too; a
+                    ' failed step closes the form and fails the test.
+                    o.BeginInvoke(New Action(Sub()
+                                                 Try
+                                                     OnForm(o)
+                                                 Catch ex As Exception
+                                                     errors.Add(ex)
+                                                     o.Close()
+                                                 End Try
+                                             End Sub))
             End Select
         Next
     End Sub
