@@ -17,7 +17,6 @@ Public Class FileTests
 
     ''' <summary>The setup saved with Save As under dat\name, and the lines written.</summary>
     Private Function Saved(ByVal f As Form_Main, ByVal name As String) As String()
-        Directory.CreateDirectory(Data)
         File.Delete(Path.Combine(Data, name & ".nx4"))
         Paths.Enqueue(Path.Combine(Data, name))
         Assert.Equal({"保存しました"}, Answering(Sub() f.mnuDataSaveAs.PerformClick()))

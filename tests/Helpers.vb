@@ -29,6 +29,8 @@ Public MustInherit Class FormTest
     End Sub
 
     Protected Function Start() As Form_Main
+        ' The empty data folder that the build makes beside the exe.
+        IO.Directory.CreateDirectory(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "dat"))
         Dim f As Form_Main = Global.PocketGearGear.My.MyProject.Forms.Form_Main
         Answering(Sub() f.Show())
         Return f
