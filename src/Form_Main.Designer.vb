@@ -256,6 +256,7 @@ Partial Class Form_Main
         'CB_Final
         '
         Me.CB_Final.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.CB_Final.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_Final.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_Final.Location = New System.Drawing.Point(321, 4)
         Me.CB_Final.Name = "CB_Final"
@@ -285,6 +286,7 @@ Partial Class Form_Main
         'CB_Primary
         '
         Me.CB_Primary.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.CB_Primary.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_Primary.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_Primary.Location = New System.Drawing.Point(162, 4)
         Me.CB_Primary.Name = "CB_Primary"
@@ -614,6 +616,7 @@ Partial Class Form_Main
         'CB_1st
         '
         Me.CB_1st.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.CB_1st.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_1st.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_1st.Location = New System.Drawing.Point(388, 10)
         Me.CB_1st.Name = "CB_1st"
@@ -724,6 +727,7 @@ Partial Class Form_Main
         'CB_6th
         '
         Me.CB_6th.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.CB_6th.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_6th.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_6th.Location = New System.Drawing.Point(388, 10)
         Me.CB_6th.Name = "CB_6th"
@@ -841,6 +845,7 @@ Partial Class Form_Main
         'CB_5th
         '
         Me.CB_5th.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.CB_5th.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_5th.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_5th.Location = New System.Drawing.Point(388, 10)
         Me.CB_5th.Name = "CB_5th"
@@ -942,6 +947,7 @@ Partial Class Form_Main
         'CB_4th
         '
         Me.CB_4th.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.CB_4th.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_4th.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_4th.Location = New System.Drawing.Point(388, 10)
         Me.CB_4th.Name = "CB_4th"
@@ -1043,6 +1049,7 @@ Partial Class Form_Main
         'CB_3rd
         '
         Me.CB_3rd.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.CB_3rd.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_3rd.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_3rd.Location = New System.Drawing.Point(388, 10)
         Me.CB_3rd.Name = "CB_3rd"
@@ -1144,6 +1151,7 @@ Partial Class Form_Main
         'CB_2nd
         '
         Me.CB_2nd.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(224, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.CB_2nd.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.CB_2nd.Font = New System.Drawing.Font("Tahoma", 16.0!, System.Drawing.FontStyle.Regular)
         Me.CB_2nd.Location = New System.Drawing.Point(388, 10)
         Me.CB_2nd.Name = "CB_2nd"

@@ -44,6 +44,22 @@ Public Class ChangeModeTests
     End Sub
 
     <Fact>
+    Public Sub BoxesKeepTheirChoiceAfterEscapeOrATypedKey()
+        Dim f = Start()
+        For Each cb In {f.CB_Primary, f.CB_Final, f.CB_1st, f.CB_2nd, f.CB_3rd, f.CB_4th, f.CB_5th, f.CB_6th}
+            ' A key goes to the box's edit part where Mono gives it one, else to the box itself.
+            Dim typed As Control = If(CType(Field(cb, "textbox_ctrl"), Control), cb)
+            For Each key In {ChrW(Keys.Escape), "x"c}
+                Handler(typed, "OnKeyPress", New KeyPressEventArgs(key))
+                Assert.NotEqual(-1, cb.SelectedIndex)
+            Next
+        Next
+        f.CB_4th.SelectedItem = "WD3"
+        f.CB_Primary.SelectedIndex = 1
+        Assert.Equal(Color.Yellow, f.CB_4th.BackColor)
+    End Sub
+
+    <Fact>
     Public Sub OCMakesTheCurrentSetupTheReference()
         Dim f = Start()
         f.CB_Primary.SelectedIndex = 1
