@@ -704,8 +704,8 @@ Handles Pan_CheckNe.Click, lbCheckNe.Click
             For i As Integer = 1 To 6
                 Calc_Speed(i, 1)
             Next
-            ' The graph is redrawn only while its panel's Top is within the form height.
-            If Pan_Graph.Top <= Me.Height Then PB_Graph.Refresh()
+            ' The graph is drawn anew only while its panel's Top is within the form height.
+            If Pan_Graph.Top <= Me.Height Then Graphic2(PB_Graph, 0)
         End If
     End Sub
 

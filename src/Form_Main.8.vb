@@ -74,9 +74,9 @@ Partial Public Class Form_Main
             For intRow = 1 To 6
                 Calc_Speed(intRow, 1)
             Next
-            ' Redraw only while the graph panel's top is within the form.
+            ' Draw the graph anew only while its panel's top is within the form.
             If Pan_Graph.Top <= Me.Height Then
-                PB_Graph.Refresh()
+                Graphic2(PB_Graph, 0)
             End If
         End If
     End Sub

@@ -77,6 +77,7 @@ Public Class ChangeModeTests
     Public Sub ShiftAndCheckRpmAreSetWithTheTrackBar()
         Dim f = Start()
         Dim sixth = CSng(f.lbSpChg6.Text)
+        Dim graph = f.PB_Graph.Image
         Handler(f.lbShiftNe, "OnClick", EventArgs.Empty)
         Assert.True(f.Pan_TB.Visible)
         Assert.Equal(Color.Red, f.btTBOK.BackColor)
@@ -88,6 +89,7 @@ Public Class ChangeModeTests
         Assert.False(f.Pan_TB.Visible)
         Assert.Equal(8000, Module1.intShiftNe)
         Assert.Equal(Format(sixth * 8000 / 9000, "###.0"), f.lbSpChg6.Text)
+        Assert.NotSame(graph, f.PB_Graph.Image)
 
         Handler(f.lbCheckNe, "OnClick", EventArgs.Empty)
         Assert.Equal(Color.Blue, f.btTBOK.BackColor)
@@ -113,6 +115,7 @@ Public Class ChangeModeTests
             Assert.True(e.Cancel)
         Next
         Dim first = CSng(f.lbSpChg1.Text)
+        Dim graph = f.PB_Graph.Image
         f.tbTyreL.Text = "1.000"
         f.tbTyreL.Focus()
         Handler(f.tbTyreL, "OnKeyDown", New KeyEventArgs(Keys.Enter))
@@ -120,6 +123,7 @@ Public Class ChangeModeTests
         Assert.True(f.CB_1st.Focused)
         Assert.Equal(1.0F, Module1.sngTyreL)
         Assert.Equal(Format(first / 1.95, "###.0"), f.lbSpChg1.Text)
+        Assert.NotSame(graph, f.PB_Graph.Image)
     End Sub
 
     <Fact>
