@@ -473,8 +473,11 @@ Partial Public Class Form_Main
                                 If l = 0 Then
                                     arrIdxNow(m) = n
                                 Else
+                                    ' sngMaxDif(l) keeps the smallest difference among this gear's hits so far.
                                     If sngMaxDif(l) < sngMaxDif(l - 1) Then
                                         arrIdxNow(m) = n
+                                    Else
+                                        sngMaxDif(l) = sngMaxDif(l - 1)
                                     End If
                                 End If
                                 l = l + 1

@@ -80,6 +80,17 @@ Public Class RequestModeTests
     End Sub
 
     <Fact>
+    Public Sub CalcTakesEachGearsClosestOption()
+        ' 3rd WD3 (76.9) and STD1 (83.5) both lie within the tolerance of 81; STD1 is closer.
+        Dim f = Request(Start(), 54, 66, 81, 96, 114, 140)
+        f.btOC.PerformClick()
+        Assert.Equal({"1,8,1,0,0,0,0,0"}, Plans(f))
+        f.btSelectOK.PerformClick()
+        Assert.Equal({"CL2", "STD1", "STD1", "STD1", "STD1", "STD1"}, {f.CB_1st, f.CB_2nd, f.CB_3rd, f.CB_4th, f.CB_5th, f.CB_6th}.Select(Function(c) c.Text))
+        Assert.Equal({"49.4", "64.9", "83.5", "102.1", "120.2", "135.4"}, {f.lbSpChg1, f.lbSpChg2, f.lbSpChg3, f.lbSpChg4, f.lbSpChg5, f.lbSpChg6}.Select(Function(l) l.Text))
+    End Sub
+
+    <Fact>
     Public Sub DraggingAPagesPicturesSlidesBetweenCandidates()
         Dim f = Request(Start(), 50, 75, 95, 120, 140, 160)
         f.btOC.PerformClick()
