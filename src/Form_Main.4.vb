@@ -495,6 +495,7 @@ Partial Public Class Form_Main
                         strDataPath = wk01
                     Case "SHIFT_NE"
                         intShiftNe = CType(wk01, Integer)
+                        intShiftNeOrg = intShiftNe
                     Case "CHECK_NE"
                         intCheckNe = CType(wk01, Integer)
                     Case "MAX_NE"

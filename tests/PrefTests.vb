@@ -109,6 +109,22 @@ Public Class PrefTests
     End Sub
 
     <Fact>
+    Public Sub ShiftRpmFromTheIniIsAlsoTheReference()
+        ' A list without SHIFT_NE leaves the saved one in force, for Org as for Change.
+        Dim list = Path.Combine(Here, "list", "XT9.RAT")
+        File.WriteAllLines(list, File.ReadAllLines(Path.Combine(Here, "list", "NX4.RAT")).Where(Function(l) Not l.StartsWith("SHIFT_NE")))
+        File.WriteAllLines(Ini, {"LIST_FILE=XT9.RAT", "SHIFT_NE=9500", "CHECK_NE=7000"})
+        Try
+            Dim f = Start()
+            Assert.Equal("9500", f.lbShiftNe.Text)
+            Assert.All({f.lbDifNe1, f.lbDifNe2, f.lbDifNe3, f.lbDifNe4, f.lbDifNe5, f.lbDifNe6}, Sub(l) Assert.Equal("±0", l.Text))
+        Finally
+            File.Delete(Ini)
+            File.Delete(list)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub VersionInfoShowsTheProgramsVersion()
         Dim f = Start()
         OnForm = Sub(o)
