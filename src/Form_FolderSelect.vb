@@ -49,7 +49,12 @@ Public Class Form_FolderSelect
                 e.Node.Nodes.Add(node)
 
                 Dim dirInfo2 As New IO.DirectoryInfo(dinfo.FullName)
-                j = dirInfo2.GetDirectories.Length
+                ' A folder that may not be read shows without an expand sign.
+                Try
+                    j = dirInfo2.GetDirectories.Length
+                Catch ex As UnauthorizedAccessException
+                    j = 0
+                End Try
 
                 If j > 0 Then
                     ' Adds a placeholder only when the folder has subfolders, so the branch shows
@@ -66,7 +71,8 @@ Public Class Form_FolderSelect
         If Me.DialogResult = Windows.Forms.DialogResult.OK Then
             Dim selectedNode As TreeNode
             selectedNode = Me.TreeView1.SelectedNode
-            strSelectedFolder = selectedNode.FullPath.Replace("\\", "\")
+            ' With no folder chosen, strSelectedFolder stays Nothing and the caller takes the root.
+            If selectedNode IsNot Nothing Then strSelectedFolder = selectedNode.FullPath.Replace("\\", "\")
         End If
     End Sub
 

@@ -191,6 +191,7 @@ Public Class Form_Pref
         Dim DR As DialogResult
 
         Module1.intPathMode = 2
+        Module1.strSelectedFolder = Nothing
         DR = frmDlg.ShowDialog
         If DR = Windows.Forms.DialogResult.OK Then
             If Module1.strSelectedFolder = Nothing Then

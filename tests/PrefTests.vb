@@ -59,6 +59,9 @@ Public Class PrefTests
                         Assert.Equal(parent, p.tbListPath.Text)
                         p.btnBrows3.PerformClick()
                         Assert.Equal(data, p.tbDataPath.Text)
+                        ' OK with no folder chosen gives the root, not the folder picked before.
+                        p.btnBrows3.PerformClick()
+                        Assert.Equal("\", p.tbDataPath.Text)
                         p.btnBrows2.PerformClick()
                         Assert.Equal(Module1.strListPath, p.tbListPath.Text)
                         Assert.Equal("NX4.RAT", p.tbListFile.Text)
@@ -71,11 +74,14 @@ Public Class PrefTests
                         If picks = 1 Then
                             tree.SelectedNode = tree.SelectedNode.Parent
                             picker.MenuItem1.PerformClick()
+                        ElseIf picks = 3 Then
+                            tree.SelectedNode = Nothing
+                            picker.MenuItem1.PerformClick()
                         Else
                             picker.MenuItem2.PerformClick()
                         End If
                     End Sub)
-        Assert.Equal(2, picks)
+        Assert.Equal(3, picks)
     End Sub
 
     <Fact>
