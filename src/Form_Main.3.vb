@@ -184,6 +184,7 @@ Partial Public Class Form_Main
         Cursor.Current = Cursors.WaitCursor
         Cursor.Show()
         ' At 500 px of width or more the landscape layout is used.
+        Dim blWasLandscape As Boolean = blLandscape
         If Me.Width >= 500 Then
             blLandscape = True
         Else
@@ -208,9 +209,9 @@ Partial Public Class Form_Main
                 Pan_Gear(i).Top = 63 * (6 - i)
                 For Each ctl In Pan_Gear(i).Controls
                     ' Controls whose name contains "Fix" keep their place. The rest move by a
-                    ' relative 8 px, so the landscape and portrait branches must apply opposite
-                    ' offsets.
-                    If InStr(ctl.Name, "Fix") < 1 Then
+                    ' relative 8 px when the layout turns, so the landscape and portrait branches
+                    ' must apply opposite offsets.
+                    If InStr(ctl.Name, "Fix") < 1 And Not blWasLandscape Then
                         With ctl
                             .Top = .Top - 8
                         End With
@@ -258,7 +259,7 @@ Partial Public Class Form_Main
                 Pan_Comb(i).Top = 63 * (6 - i)
                 For Each ctl In Pan_Comb(i).Controls
                     With ctl
-                        .Top = .Top - 8
+                        If Not blWasLandscape Then .Top = .Top - 8
                     End With
                 Next
             Next
@@ -290,7 +291,7 @@ Partial Public Class Form_Main
                 Pan_Gear(i).Height = 78
                 Pan_Gear(i).Top = 68 + (6 - i) * 78
                 For Each ctl In Pan_Gear(i).Controls
-                    If InStr(ctl.Name, "Fix") < 1 Then
+                    If InStr(ctl.Name, "Fix") < 1 And blWasLandscape Then
                         ctl.Top = ctl.Top + 8
                     End If
                 Next
@@ -333,7 +334,7 @@ Partial Public Class Form_Main
                 Pan_Comb(i).Height = 78
                 Pan_Comb(i).Top = 78 * (6 - i)
                 For Each ctl In Pan_Comb(i).Controls
-                    ctl.Top = ctl.Top + 8
+                    If blWasLandscape Then ctl.Top = ctl.Top + 8
                 Next
             Next
             If intPanelMode = 2 Then

@@ -170,13 +170,20 @@ Public Class ChangeModeTests
     <Fact>
     Public Sub WideWindowGetsTheLandscapeLayout()
         Dim f = Start()
+        Dim tops = Function() {f.CB_1st.Top, f.lbM1.Top}
+        Dim portrait = tops()
         f.Width = 640
         Assert.Equal(f.Width - 160, f.Pan_Top.Left)
         Assert.Equal(63, f.Panel1.Height)
         Assert.Equal(315, f.Panel1.Top)
+        ' A second width on the same side of 500 moves no control within its row.
+        f.Width = 700
+        Assert.Equal(portrait.Select(Function(t) t - 8), tops())
         f.Width = 480
         Assert.Equal(0, f.Pan_Top.Left)
         Assert.Equal(78, f.Panel1.Height)
         Assert.Equal(458, f.Panel1.Top)
+        f.Width = 470
+        Assert.Equal(portrait, tops())
     End Sub
 End Class
