@@ -202,15 +202,16 @@ Partial Public Class Form_Main
                 ' Items are added from the last array element to the first, so combo index =
                 ' UBound - array index. Because the loop runs downward, k ends at the lowest array
                 ' index whose name contains "1". Example: UBound 3 with the match at index 1
-                ' selects combo index 2.
+                ' selects combo index 2. If no name contains "1", k stays 0, the list's first.
+                k = 0
                 For i = UBound(cmbGear1) To 0 Step -1
                     CB_1st.Items.Add(cmbGear1(i).strName)
-                    ' If no name contains "1", k keeps whatever value it held before this loop.
                     If InStr(cmbGear1(i).strName, "1") > 0 Then k = i
                 Next
                 CB_1st.SelectedIndex = UBound(cmbGear1) - k
 
                 CB_2nd.Items.Clear()
+                k = 0
                 For i = UBound(cmbGear2) To 0 Step -1
                     CB_2nd.Items.Add(cmbGear2(i).strName)
                     If InStr(cmbGear2(i).strName, "1") > 0 Then k = i
@@ -218,6 +219,7 @@ Partial Public Class Form_Main
                 CB_2nd.SelectedIndex = UBound(cmbGear2) - k
 
                 CB_3rd.Items.Clear()
+                k = 0
                 For i = UBound(cmbGear3) To 0 Step -1
                     CB_3rd.Items.Add(cmbGear3(i).strName)
                     If InStr(cmbGear3(i).strName, "1") > 0 Then k = i
@@ -225,6 +227,7 @@ Partial Public Class Form_Main
                 CB_3rd.SelectedIndex = UBound(cmbGear3) - k
 
                 CB_4th.Items.Clear()
+                k = 0
                 For i = UBound(cmbGear4) To 0 Step -1
                     CB_4th.Items.Add(cmbGear4(i).strName)
                     If InStr(cmbGear4(i).strName, "1") > 0 Then k = i
@@ -232,6 +235,7 @@ Partial Public Class Form_Main
                 CB_4th.SelectedIndex = UBound(cmbGear4) - k
 
                 CB_5th.Items.Clear()
+                k = 0
                 For i = UBound(cmbGear5) To 0 Step -1
                     CB_5th.Items.Add(cmbGear5(i).strName)
                     If InStr(cmbGear5(i).strName, "1") > 0 Then k = i
@@ -239,6 +243,7 @@ Partial Public Class Form_Main
                 CB_5th.SelectedIndex = UBound(cmbGear5) - k
 
                 CB_6th.Items.Clear()
+                k = 0
                 For i = UBound(cmbGear6) To 0 Step -1
                     CB_6th.Items.Add(cmbGear6(i).strName)
                     If InStr(cmbGear6(i).strName, "1") > 0 Then k = i

@@ -40,6 +40,12 @@ Public Class FileTests
             Assert.Equal("8000", f.lbShiftNe.Text)
             Assert.Equal(f.lbSpChg6.Text, f.lbSpOrg6.Text)
 
+            ' No 1st option holds a 1: the list's first one is chosen.
+            File.WriteAllText(second, File.ReadAllText(second).Replace("STD1,14,36", "STD,14,36"))
+            Paths.Enqueue(second)
+            Assert.Empty(Answering(Sub() f.mnuOpenList.PerformClick()))
+            Assert.Equal("STD", f.CB_1st.Text)
+
             File.WriteAllText(second, "HELLO" & vbCrLf)
             Paths.Enqueue(second)
             Assert.Equal({"認識できないファイル", "機種ファイルにエラーが発生しました" & vbCrLf & "プログラムを終了します"},
