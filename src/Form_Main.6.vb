@@ -424,6 +424,7 @@ Partial Public Class Form_Main
 
         ReDim strSelected(0)
         Dim sngMaxDif(intMaxPlan - 1) As Single
+        Dim blWider As Boolean = True
 
         Dim i, j, k, l, m, n As Integer
 
@@ -437,10 +438,12 @@ Partial Public Class Form_Main
 
         k = 1
         ' Tolerance k starts at 1 and grows by 1 each pass until at least one combination is
-        ' recorded. strSelected always keeps an empty last slot, so UBound 1 means one entry. If
-        ' any gear's first blGearPlan entry is False, or blM34 never allows the chosen pair, this
-        ' loop does not end.
-        While UBound(strSelected) < 1
+        ' recorded. strSelected always keeps an empty last slot, so UBound 1 means one entry. It
+        ' stops once a pass leaves out no candidate for its difference, as a wider k could then
+        ' add nothing: when a gear's first blGearPlan entry is False, or blM34 never allows the
+        ' chosen pair.
+        While UBound(strSelected) < 1 And blWider
+            blWider = False
             For i = 0 To cmbPrimary.Length - 1
                 For j = 0 To cmbFinal.Length - 1
                     For m = 0 To 5
@@ -481,6 +484,8 @@ Partial Public Class Form_Main
                                     End If
                                 End If
                                 l = l + 1
+                            Else
+                                blWider = True
                             End If
                         Next n
 
@@ -503,6 +508,11 @@ Partial Public Class Form_Main
             k = k + 1
         End While
 
+        If UBound(strSelected) < 1 Then
+            MessageBox.Show("該当する組み合わせが存在しません")
+            btSelectCansel_Click(Nothing, EventArgs.Empty)
+            Return
+        End If
         Disp_Select()
     End Sub
 End Class

@@ -91,6 +91,25 @@ Public Class RequestModeTests
     End Sub
 
     <Fact>
+    Public Sub CalcSaysSoWhenNoSetupCanBeFound()
+        ' The 5th has no option in the list's first row, so no setup has a 5th.
+        Dim lists = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "list")
+        Dim list = IO.Path.Combine(lists, "XT9.RAT")
+        IO.File.WriteAllText(list, IO.File.ReadAllText(IO.Path.Combine(lists, "NX4.RAT")).Replace("STD1,25,24", "99,0,0"))
+        Try
+            Dim f = Start()
+            Paths.Enqueue(list)
+            Answering(Sub() f.mnuOpenList.PerformClick())
+            Request(f, 50, 75, 95, 120, 140, 160)
+            Assert.Equal({"該当する組み合わせが存在しません"}, Answering(Sub() f.btOC.PerformClick()))
+            Assert.False(f.tabSelect.Visible)
+            Assert.True(f.btOC.Enabled)
+        Finally
+            IO.File.Delete(list)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DraggingAPagesPicturesSlidesBetweenCandidates()
         Dim f = Request(Start(), 50, 75, 95, 120, 140, 160)
         f.btOC.PerformClick()
