@@ -263,6 +263,7 @@ Partial Public Class Form_Main
         For ii = 1 To 6
             ' Returns before any drawing when a label is empty, leaving the new bitmap blank.
             If lbSpeed(0, ii).Text = Nothing Or lbSpeed(1, ii).Text = Nothing Then
+                gra_dia.Dispose()
                 Exit Sub
             End If
             ' Mode 1 takes the plotted speeds from the NumericUpDowns, mode 2 takes the comparison
@@ -312,7 +313,7 @@ Partial Public Class Form_Main
         For ii = 1 To 6
             ' Zero equals Nothing for a Single, so the first zero speed stops the plot for that
             ' gear and all later ones.
-            If negi(ii) = Nothing Then Exit Sub
+            If negi(ii) = Nothing Then Exit For
             Pen1.Dispose()
             co1 = Pan_Gear(ii).BackColor
             Pen1 = New Pen(co1, 1)
@@ -471,6 +472,7 @@ Partial Public Class Form_Main
         ' Without the file every setting keeps its current value.
         If File.Exists(file_name) Then
             SR = New StreamReader(file_name, System.Text.Encoding.GetEncoding("Shift_JIS"))
+            Try
             Do While SR.Peek() > -1
                 wk = SR.ReadLine()
                 ' An empty line equals Nothing in VB; skipping it keeps Substring(0, 1) from
@@ -485,7 +487,8 @@ Partial Public Class Form_Main
                 wk01 = wk.Substring(InStr(wk, "="), Len(wk) - InStr(wk, "="))
                 If InStr(wk, "=") > 1 Then wk00 = wk.Substring(0, InStr(wk, "=") - 1) Else Continue Do
                 ' Unknown keys are ignored, and a repeated key overrides the earlier one.
-                ' Non-numeric values make CType throw, which is not caught here.
+                ' Non-numeric values make CType throw, which is not caught here; the file is
+                ' closed all the same.
                 Select Case wk00
                     Case "LIST_PATH"
                         strListPath = wk01
@@ -510,7 +513,9 @@ Partial Public Class Form_Main
                         blDispFileName = (wk01 = "True")
                 End Select
             Loop
-            SR.Close()
+            Finally
+                SR.Close()
+            End Try
         End If
     End Sub
 #End Region
@@ -520,7 +525,7 @@ Partial Public Class Form_Main
         Dim myExePath As String
         Dim Path As String
         Dim file_name As String
-        Dim SR As StreamReader
+        Dim SR As StreamReader = Nothing
         Dim wk As String
         Dim wk00() As String
         Dim ii, jj As Integer
@@ -560,6 +565,7 @@ Partial Public Class Form_Main
                 SR.Close()
                 blCombiExist = True
             Catch ex As Exception
+                If SR IsNot Nothing Then SR.Close()
                 MessageBox.Show(ex.Message)
                 blCombiExist = False
             End Try

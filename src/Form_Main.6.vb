@@ -15,8 +15,9 @@ Partial Public Class Form_Main
         Dim intIdxFinal As Integer
 
         If File.Exists(OpenFileDialog1.FileName) = True Then
+            Dim sr As StreamReader = Nothing
             Try
-                Dim sr As StreamReader = New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("Shift_JIS"))
+                sr = New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("Shift_JIS"))
                 Dim strBuff As String
                 Dim sngSpeed(6) As Single
                 Dim objC34 As New Combi
@@ -256,6 +257,7 @@ Partial Public Class Form_Main
                 blListLoaded = True
 
             Catch ex As Exception
+                If sr IsNot Nothing Then sr.Close()
                 MessageBox.Show(ex.Message)
             End Try
         End If

@@ -596,8 +596,11 @@ Handles mnuDataBeam.Click
 
         boolCP = Wireless.CreateProc("\windows\beam.exe", SaveFileDialog1.FileName, Nothing)
 
-        If boolCP = False Then MsgBox("beam.exe の起動失敗")
-        MsgBox("[" & strNow & "]の名前でビームします")
+        If boolCP = False Then
+            MsgBox("beam.exe の起動失敗")
+        Else
+            MsgBox("[" & strNow & "]の名前でビームします")
+        End If
         blBeamSave = False
     End Sub
 
