@@ -20,16 +20,16 @@ Partial Public Class Form_Main
                 sr = New StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("Shift_JIS"))
                 Dim strBuff As String
                 Dim sngSpeed(6) As Single
-                Dim objC34 As New Combi
+                Dim objCPrimary As New Combi
                 Dim objCFinal As New Combi
                 Dim arrPlan(6) As String
 
                 Dim i As Integer
-                Dim Temp() As String
+                Dim strParts() As String
 
                 strBuff = sr.ReadLine
-                Temp = strBuff.Split(":")
-                If Temp(0) <> "FROM" Then
+                strParts = strBuff.Split(":")
+                If strParts(0) <> "FROM" Then
                     ' The exception type carries no meaning. Each Throw only reaches the Catch
                     ' below, which shows the message; every throw comes before the first change to
                     ' the form.
@@ -37,7 +37,7 @@ Partial Public Class Form_Main
                 Else
                     ' SaveData writes the name upper-cased and it is lower-cased here, so the
                     ' match only succeeds while strMachine is held in lower case.
-                    If LCase(Temp(1)) <> strMachine & ".rat" Then
+                    If LCase(strParts(1)) <> strMachine & ".rat" Then
                         Throw New System.DivideByZeroException("Err:機種" & vbCrLf & "データ読み込み中止")
                     End If
                 End If
@@ -60,7 +60,7 @@ Partial Public Class Form_Main
                 intDri = strBuff
                 strBuff = sr.ReadLine
                 intDrv = strBuff
-                objC34.setCombi(intDri, intDrv, Nothing)
+                objCPrimary.setCombi(intDri, intDrv, Nothing)
 
                 strBuff = sr.ReadLine
                 intDri = strBuff
@@ -69,14 +69,14 @@ Partial Public Class Form_Main
                 objCFinal.setCombi(intDri, intDrv, Nothing)
 
                 strBuff = sr.ReadLine
-                Temp = strBuff.Split("-")
+                strParts = strBuff.Split("-")
                 ' SaveData joins gear names with "-", so a name containing "-" would split into
                 ' too many parts and be rejected.
-                If Temp.Length <> 6 Then
+                If strParts.Length <> 6 Then
                     Throw New System.DivideByZeroException("Err:ギアプラン" & vbCrLf & "データ読み込み中止")
                 Else
                     For i = 0 To 5
-                        arrPlan(i + 1) = Temp(i)
+                        arrPlan(i + 1) = strParts(i)
                     Next i
                 End If
 
@@ -104,7 +104,7 @@ Partial Public Class Form_Main
                 Dim blFlagPlan(6) As Boolean
                 Dim intIdxPlan(6) As Integer
                 For i = 0 To cmbPrimary.Length - 1
-                    If Object.Equals(objC34, cmbPrimary(i)) Then
+                    If Object.Equals(objCPrimary, cmbPrimary(i)) Then
                         blPrimary = True
                         intIdxPrimary = i
                         Exit For
@@ -134,7 +134,7 @@ Partial Public Class Form_Main
                         ' final × gear ratio × 0.06. Example: 10000 × 1.800 × a combined ratio of
                         ' 0.1 × 0.06 = 108.0. The saved speed must agree within 0.01, so a file
                         ' whose values no longer reproduce it is rejected.
-                        sngBuffSpeed = intShiftNe * sngTyreL * objC34.dbValue * objCFinal.dbValue * cmbGear1(i).dbValue * 0.06
+                        sngBuffSpeed = intShiftNe * sngTyreL * objCPrimary.dbValue * objCFinal.dbValue * cmbGear1(i).dbValue * 0.06
                         If Math.Abs(sngBuffSpeed - sngSpeed(1)) >= 0.01 Then
                             Throw New System.DivideByZeroException("Err:1速 スピード" & vbCrLf & "データ読み込み中止")
                         Else
@@ -150,7 +150,7 @@ Partial Public Class Form_Main
                 For i = 0 To cmbGear2.Length - 1
                     If arrPlan(2) = cmbGear2(i).strName Then
                         Dim sngBuffSpeed As Single
-                        sngBuffSpeed = intShiftNe * sngTyreL * objC34.dbValue * objCFinal.dbValue * cmbGear2(i).dbValue * 0.06
+                        sngBuffSpeed = intShiftNe * sngTyreL * objCPrimary.dbValue * objCFinal.dbValue * cmbGear2(i).dbValue * 0.06
                         If Math.Abs(sngBuffSpeed - sngSpeed(2)) >= 0.01 Then
                             Throw New System.DivideByZeroException("Err:2速 スピード" & vbCrLf & "データ読み込み中止")
                         Else
@@ -166,7 +166,7 @@ Partial Public Class Form_Main
                 For i = 0 To cmbGear3.Length - 1
                     If arrPlan(3) = cmbGear3(i).strName Then
                         Dim sngBuffSpeed As Single
-                        sngBuffSpeed = intShiftNe * sngTyreL * objC34.dbValue * objCFinal.dbValue * cmbGear3(i).dbValue * 0.06
+                        sngBuffSpeed = intShiftNe * sngTyreL * objCPrimary.dbValue * objCFinal.dbValue * cmbGear3(i).dbValue * 0.06
                         If Math.Abs(sngBuffSpeed - sngSpeed(3)) >= 0.01 Then
                             Throw New System.DivideByZeroException("Err:3速 スピード" & vbCrLf & "データ読み込み中止")
                         Else
@@ -182,7 +182,7 @@ Partial Public Class Form_Main
                 For i = 0 To cmbGear4.Length - 1
                     If arrPlan(4) = cmbGear4(i).strName Then
                         Dim sngBuffSpeed As Single
-                        sngBuffSpeed = intShiftNe * sngTyreL * objC34.dbValue * objCFinal.dbValue * cmbGear4(i).dbValue * 0.06
+                        sngBuffSpeed = intShiftNe * sngTyreL * objCPrimary.dbValue * objCFinal.dbValue * cmbGear4(i).dbValue * 0.06
                         If Math.Abs(sngBuffSpeed - sngSpeed(4)) >= 0.01 Then
                             Throw New System.DivideByZeroException("Err:4速 スピード" & vbCrLf & "データ読み込み中止")
                         Else
@@ -198,7 +198,7 @@ Partial Public Class Form_Main
                 For i = 0 To cmbGear5.Length - 1
                     If arrPlan(5) = cmbGear5(i).strName Then
                         Dim sngBuffSpeed As Single
-                        sngBuffSpeed = intShiftNe * sngTyreL * objC34.dbValue * objCFinal.dbValue * cmbGear5(i).dbValue * 0.06
+                        sngBuffSpeed = intShiftNe * sngTyreL * objCPrimary.dbValue * objCFinal.dbValue * cmbGear5(i).dbValue * 0.06
                         If Math.Abs(sngBuffSpeed - sngSpeed(5)) >= 0.01 Then
                             Throw New System.DivideByZeroException("Err:5速 スピード" & vbCrLf & "データ読み込み中止")
                         Else
@@ -214,7 +214,7 @@ Partial Public Class Form_Main
                 For i = 0 To cmbGear6.Length - 1
                     If arrPlan(6) = cmbGear6(i).strName Then
                         Dim sngBuffSpeed As Single
-                        sngBuffSpeed = intShiftNe * sngTyreL * objC34.dbValue * objCFinal.dbValue * cmbGear6(i).dbValue * 0.06
+                        sngBuffSpeed = intShiftNe * sngTyreL * objCPrimary.dbValue * objCFinal.dbValue * cmbGear6(i).dbValue * 0.06
                         If Math.Abs(sngBuffSpeed - sngSpeed(6)) >= 0.01 Then
                             Throw New System.DivideByZeroException("Err:6速 スピード" & vbCrLf & "データ読み込み中止")
                         Else
@@ -420,12 +420,12 @@ Partial Public Class Form_Main
         ' before it starts.
         Me.Refresh()
 
-        Dim sngMax(5) As Single
+        Dim sngWanted(5) As Single
         Dim sngDif As Single
         Dim arrIdxNow(5) As Integer
 
         ReDim strSelected(0)
-        Dim sngMaxDif(intMaxPlan - 1) As Single
+        Dim sngMinDif(intMaxPlan - 1) As Single
         Dim blWider As Boolean = True
 
         Dim i, j, k, l, m, n As Integer
@@ -433,7 +433,7 @@ Partial Public Class Form_Main
         Dim Combis() As Combi
 
         For i = 0 To 5
-            sngMax(i) = NUDs(i + 1).Value
+            sngWanted(i) = NUDs(i + 1).Value
         Next i
 
         ReDim strSelected(0)
@@ -472,17 +472,17 @@ Partial Public Class Form_Main
                             End If
                             ' Same speed formula as Calc_Speed, compared with this gear's target
                             ' speed from NUDs(m + 1).
-                            sngDif = Math.Abs(intShiftNe * sngTyreL * cmbPrimary(i).dbValue * cmbFinal(j).dbValue * Combis(n).dbValue * 0.06 - sngMax(m))
+                            sngDif = Math.Abs(intShiftNe * sngTyreL * cmbPrimary(i).dbValue * cmbFinal(j).dbValue * Combis(n).dbValue * 0.06 - sngWanted(m))
                             If sngDif <= k Then
-                                sngMaxDif(l) = sngDif
+                                sngMinDif(l) = sngDif
                                 If l = 0 Then
                                     arrIdxNow(m) = n
                                 Else
-                                    ' sngMaxDif(l) keeps the smallest difference among this gear's hits so far.
-                                    If sngMaxDif(l) < sngMaxDif(l - 1) Then
+                                    ' sngMinDif(l) keeps the smallest difference among this gear's hits so far.
+                                    If sngMinDif(l) < sngMinDif(l - 1) Then
                                         arrIdxNow(m) = n
                                     Else
-                                        sngMaxDif(l) = sngMaxDif(l - 1)
+                                        sngMinDif(l) = sngMinDif(l - 1)
                                     End If
                                 End If
                                 l = l + 1

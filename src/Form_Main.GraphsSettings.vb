@@ -250,7 +250,7 @@ Partial Public Class Form_Main
         Dim X, Y As Integer
         Dim lastY, lastX As Integer
         Dim X2 As Integer
-        Dim P1(6), negi(6) As Single
+        Dim sngRefSpeed(6), sngPlotSpeed(6) As Single
         Dim Pen1 As Pen
         Dim co1 As Color
         Dim blushi As SolidBrush
@@ -271,14 +271,14 @@ Partial Public Class Form_Main
             ' Single or CType throws.
             Select Case intM
                 Case 1
-                    P1(ii) = CType(lbSpeed(0, ii).Text, Single)
-                    negi(ii) = CType(NUDs(ii).Value, Single)
+                    sngRefSpeed(ii) = CType(lbSpeed(0, ii).Text, Single)
+                    sngPlotSpeed(ii) = CType(NUDs(ii).Value, Single)
                 Case 2
-                    P1(ii) = CType(NUDs(ii).Value, Single)
-                    negi(ii) = CType(lbSpeed(1, ii).Text, Single)
+                    sngRefSpeed(ii) = CType(NUDs(ii).Value, Single)
+                    sngPlotSpeed(ii) = CType(lbSpeed(1, ii).Text, Single)
                 Case Else
-                    P1(ii) = CType(lbSpeed(0, ii).Text, Single)
-                    negi(ii) = CType(lbSpeed(1, ii).Text, Single)
+                    sngRefSpeed(ii) = CType(lbSpeed(0, ii).Text, Single)
+                    sngPlotSpeed(ii) = CType(lbSpeed(1, ii).Text, Single)
             End Select
         Next
 
@@ -313,23 +313,23 @@ Partial Public Class Form_Main
         For ii = 1 To 6
             ' Zero equals Nothing for a Single, so the first zero speed stops the plot for that
             ' gear and all later ones.
-            If negi(ii) = Nothing Then Exit For
+            If sngPlotSpeed(ii) = Nothing Then Exit For
             Pen1.Dispose()
             co1 = Pan_Gear(ii).BackColor
             Pen1 = New Pen(co1, 1)
             ' X holds a Y pixel here. The line runs from the origin to the right edge at the speed
-            ' reached at intMaxNe, negi * intMaxNe / intShiftNe. For example, 100 at 10000 gives
-            ' 140 at 14000.
-            X = (target.Height - 23 - ((target.Height - 23) * (intMaxNe * negi(ii) / intShiftNe)) / intMaxSpeed)
+            ' reached at intMaxNe, sngPlotSpeed * intMaxNe / intShiftNe. For example, 100 at 10000
+            ' gives 140 at 14000.
+            X = (target.Height - 23 - ((target.Height - 23) * (intMaxNe * sngPlotSpeed(ii) / intShiftNe)) / intMaxSpeed)
             gra_dia.DrawLine(Pen1, 38, target.Height - 23, target.Width, X)
 
             Pen1.DashStyle = Drawing2D.DashStyle.Dash
             If intM = 2 Then
-                X = (target.Height - 23 - ((target.Height - 23) * (intMaxNe * P1(ii) / intShiftNe)) / intMaxSpeed)
+                X = (target.Height - 23 - ((target.Height - 23) * (intMaxNe * sngRefSpeed(ii) / intShiftNe)) / intMaxSpeed)
             Else
-                ' Label values in P1 are scaled by intShiftNeOrg. In mode 2, P1 comes from the
-                ' NumericUpDowns and is scaled by the current intShiftNe.
-                X = (target.Height - 23 - ((target.Height - 23) * (intMaxNe * P1(ii) / intShiftNeOrg)) / intMaxSpeed)
+                ' Label values in sngRefSpeed are scaled by intShiftNeOrg. In mode 2, sngRefSpeed
+                ' comes from the NumericUpDowns and is scaled by the current intShiftNe.
+                X = (target.Height - 23 - ((target.Height - 23) * (intMaxNe * sngRefSpeed(ii) / intShiftNeOrg)) / intMaxSpeed)
             End If
             gra_dia.DrawLine(Pen1, 38, target.Height - 23, target.Width, X)
             Pen1.DashStyle = Drawing2D.DashStyle.Solid
@@ -338,16 +338,16 @@ Partial Public Class Form_Main
             co1 = Color.White
             Pen1 = New Pen(co1, 1)
 
-            Y = target.Height - 23 - ((target.Height - 23) * (negi(ii) / intMaxSpeed))
+            Y = target.Height - 23 - ((target.Height - 23) * (sngPlotSpeed(ii) / intMaxSpeed))
             If ii = 1 Then
                 X2 = 38 + ((target.Width - 38) * intShiftNe) / intMaxNe
                 gra_dia.DrawLine(Pen1, 38, target.Height - 23, X2, Y)
                 lastX = X2
             Else
                 ' After shifting at the previous gear's speed the engine drops to intShiftNe *
-                ' negi(ii-1) / negi(ii). With intShiftNe 10000 and speeds 100 then 125 that is
-                ' 8000.
-                X = CType((intShiftNe - intShiftNe * (negi(ii) - negi(ii - 1)) / negi(ii)), Single)
+                ' sngPlotSpeed(ii-1) / sngPlotSpeed(ii). With intShiftNe 10000 and speeds 100 then
+                ' 125 that is 8000.
+                X = CType((intShiftNe - intShiftNe * (sngPlotSpeed(ii) - sngPlotSpeed(ii - 1)) / sngPlotSpeed(ii)), Single)
                 X2 = 38 + ((target.Width - 38) * X) / intMaxNe
 
                 ' Saw-tooth: a horizontal line at the previous gear's speed from the shift point
@@ -461,9 +461,9 @@ Partial Public Class Form_Main
         Dim Path As String
         Dim file_name As String
         Dim SR As StreamReader
-        Dim wk As String
-        Dim wk00 As String = Nothing
-        Dim wk01 As String
+        Dim strLine As String
+        Dim strParamKey As String = Nothing
+        Dim strParamValue As String
 
         myExePath = _
             System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
@@ -474,43 +474,43 @@ Partial Public Class Form_Main
             SR = New StreamReader(file_name, System.Text.Encoding.GetEncoding("Shift_JIS"))
             Try
             Do While SR.Peek() > -1
-                wk = SR.ReadLine()
+                strLine = SR.ReadLine()
                 ' An empty line equals Nothing in VB; skipping it keeps Substring(0, 1) from
                 ' throwing.
-                If wk = Nothing Then Continue Do
+                If strLine = Nothing Then Continue Do
                 ' Lines starting with ', # or / are comments. A line ending in = has no value and
                 ' keeps the current setting.
-                If wk.Substring(0, 1) = "'" Or wk.Substring(0, 1) = "#" Or wk.Substring(0, 1) = "/" _
-                Or wk.Substring(wk.Length - 1, 1) = "=" Then Continue Do
+                If strLine.Substring(0, 1) = "'" Or strLine.Substring(0, 1) = "#" Or strLine.Substring(0, 1) = "/" _
+                Or strLine.Substring(strLine.Length - 1, 1) = "=" Then Continue Do
                 ' The value is everything after the first =, so it may contain further = signs. A
                 ' line without = or starting with = is skipped by the next check.
-                wk01 = wk.Substring(InStr(wk, "="), Len(wk) - InStr(wk, "="))
-                If InStr(wk, "=") > 1 Then wk00 = wk.Substring(0, InStr(wk, "=") - 1) Else Continue Do
+                strParamValue = strLine.Substring(InStr(strLine, "="), Len(strLine) - InStr(strLine, "="))
+                If InStr(strLine, "=") > 1 Then strParamKey = strLine.Substring(0, InStr(strLine, "=") - 1) Else Continue Do
                 ' Unknown keys are ignored, and a repeated key overrides the earlier one.
                 ' Non-numeric values make CType throw, which is not caught here; the file is
                 ' closed all the same.
-                Select Case wk00
+                Select Case strParamKey
                     Case "LIST_PATH"
-                        strListPath = wk01
+                        strListPath = strParamValue
                     Case "LIST_FILE"
-                        strListFile = wk01
+                        strListFile = strParamValue
                     Case "DATA_PATH"
-                        strDataPath = wk01
+                        strDataPath = strParamValue
                     Case "SHIFT_NE"
-                        intShiftNe = CType(wk01, Integer)
+                        intShiftNe = CType(strParamValue, Integer)
                         intShiftNeOrg = intShiftNe
                     Case "CHECK_NE"
-                        intCheckNe = CType(wk01, Integer)
+                        intCheckNe = CType(strParamValue, Integer)
                     Case "MAX_NE"
-                        intMaxNe = CType(wk01, Integer)
+                        intMaxNe = CType(strParamValue, Integer)
                         ' The TrackBar counts in hundreds: MAX_NE=14000 gives a maximum of 140.
                         TrackBar1.Maximum = CType(intMaxNe / 100, Integer)
                     Case "MAX_SPEED"
-                        intMaxSpeed = CType(wk01, Integer)
+                        intMaxSpeed = CType(strParamValue, Integer)
                     Case "TYRE_L"
-                        sngTyreL = CType(wk01, Single)
+                        sngTyreL = CType(strParamValue, Single)
                     Case "DISP_FILENAME"
-                        blDispFileName = (wk01 = "True")
+                        blDispFileName = (strParamValue = "True")
                 End Select
             Loop
             Finally
@@ -526,8 +526,8 @@ Partial Public Class Form_Main
         Dim Path As String
         Dim file_name As String
         Dim SR As StreamReader = Nothing
-        Dim wk As String
-        Dim wk00() As String
+        Dim strLine As String
+        Dim strFields() As String
         Dim ii, jj As Integer
 
         myExePath = System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
@@ -546,13 +546,13 @@ Partial Public Class Form_Main
                 ' Catch reports and treats as no combination file.
                 ReDim strComb(6, intMaxPlan ^ 2 + intMaxPlan * 4)
                 Do Until SR.Peek() <= -1
-                    wk = SR.ReadLine()
-                    If wk = Nothing Then Continue Do
-                    wk00 = wk.Split(",")
+                    strLine = SR.ReadLine()
+                    If strLine = Nothing Then Continue Do
+                    strFields = strLine.Split(",")
                     ' Lines with fewer than 3 comma-separated fields are skipped.
-                    If wk00.Length >= 3 Then
-                        For jj = 0 To wk00.Length - 1
-                            strComb(jj, ii) = wk00(jj)
+                    If strFields.Length >= 3 Then
+                        For jj = 0 To strFields.Length - 1
+                            strComb(jj, ii) = strFields(jj)
                         Next
                         ii += 1
                     End If

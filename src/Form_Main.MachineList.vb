@@ -7,9 +7,9 @@ Partial Public Class Form_Main
     Private Sub LoadList()
         'リストを読み込む
         Dim strBuf As String
-        Dim strBuf2 As String
+        Dim strParamKey As String
         Dim strArrayImport() As String
-        Dim strParamName As String
+        Dim strParamValue As String
         Dim i As Integer
         Dim k As Integer
         Dim strGrName As String
@@ -275,7 +275,7 @@ Partial Public Class Form_Main
                 '
                 '各パラメタを書き込み
                 '
-                strBuf2 = Nothing
+                strParamKey = Nothing
                 Do While sr.Peek() > -1
                     strBuf = sr.ReadLine
                     ' Comparing with Nothing is also true for an empty string, so blank lines are
@@ -289,27 +289,27 @@ Partial Public Class Form_Main
                         strBuf.Substring(strBuf.Length - 1, 1) = "=" Then GoTo NEXTREADLINE
                     ' InStr is 1-based, so this takes the text after the first "=". Example:
                     ' "MAX_NE=12000" gives InStr 7 and Substring(7, 5) = "12000".
-                    strParamName = strBuf.Substring(InStr(strBuf, "=") _
+                    strParamValue = strBuf.Substring(InStr(strBuf, "=") _
                     , Len(strBuf) - InStr(strBuf, "="))
                     ' Lines with no "=" (InStr 0) or with "=" in the first position have no key
                     ' and are ignored. Keys not listed below are ignored as well.
                     If InStr(strBuf, "=") > 1 Then        'データありのとき
-                        strBuf2 = strBuf.Substring(0, InStr(strBuf, "=") - 1)
-                        Select Case strBuf2
+                        strParamKey = strBuf.Substring(0, InStr(strBuf, "=") - 1)
+                        Select Case strParamKey
                             Case "SHIFT_NE"
-                                intShiftNe = CInt(strParamName)
+                                intShiftNe = CInt(strParamValue)
                                 intShiftNeOrg = intShiftNe
                             Case "MAX_NE"
-                                intMaxNe = CInt(strParamName)
+                                intMaxNe = CInt(strParamValue)
                                 ' The track bar counts in hundreds of rpm. Example: MAX_NE 12000
                                 ' gives a maximum of 120.
                                 TrackBar1.Maximum = intMaxNe / 100
                             Case "MAX_SPEED"
-                                intMaxSpeed = CInt(strParamName)
+                                intMaxSpeed = CInt(strParamValue)
                             Case "TYRE_L"
-                                sngTyreL = CSng(strParamName)
+                                sngTyreL = CSng(strParamValue)
                             Case "CHECK_NE"
-                                intCheckNe = CInt(strParamName)
+                                intCheckNe = CInt(strParamValue)
                         End Select
                     End If
 NEXTREADLINE:

@@ -27,16 +27,16 @@ Partial Public Class Form_Main
         Dim pointPbRight As New Point(292, 48) 'Side Picture
         Dim ptBtOKLT As New Point(3, 4) '選択ボタンの位置設定
         Dim ptBtCLLT As New Point(115, 4)
-        Dim ptLbel7T As New Point(227, 0) 'Label2-1の位置
-        Dim ptLbel8T As New Point(227, 21) '''2-2
-        Dim ptLbelFinL As New Point(294, 6) '''3
-        Dim ptLbelPrL As New Point(387, 6) '''4
+        Dim ptLblShiftNe As New Point(227, 0)
+        Dim ptLblTyreL As New Point(227, 21)
+        Dim ptLblPrimary As New Point(294, 6)
+        Dim ptLblFinal As New Point(387, 6)
 
         Dim szPbLeft As New Size(288, 442)
         Dim szPbRight As New Size(188, 444)
         Dim szBtOKCl As New Size(109, 40)
-        Dim szLbl1st2nd As New Size(73, 23)
-        Dim szLblFinPr As New Size(88, 35)
+        Dim szLblShiftNeTyreL As New Size(73, 23)
+        Dim szLblPrimaryFinal As New Size(88, 35)
 
         fontSmall = New Font("Tahoma", 8, FontStyle.Regular)
         fontMedium = New Font("Tahoma", 11, FontStyle.Regular)
@@ -83,18 +83,18 @@ Partial Public Class Form_Main
             ptBtCLLT.X = 0
             ptBtCLLT.Y = 55
 
-            ptLbel7T.X = 530
-            ptLbel7T.Y = 118
-            szLbl1st2nd.Width = 103
-            szLbl1st2nd.Height = 40
-            ptLbel8T.X = 530
-            ptLbel8T.Y = 173
-            ptLbelFinL.X = 530
-            ptLbelFinL.Y = 8
-            szLblFinPr.Width = 103
-            szLblFinPr.Height = 40
-            ptLbelPrL.X = 530
-            ptLbelPrL.Y = 63
+            ptLblShiftNe.X = 530
+            ptLblShiftNe.Y = 118
+            szLblShiftNeTyreL.Width = 103
+            szLblShiftNeTyreL.Height = 40
+            ptLblTyreL.X = 530
+            ptLblTyreL.Y = 173
+            ptLblPrimary.X = 530
+            ptLblPrimary.Y = 8
+            szLblPrimaryFinal.Width = 103
+            szLblPrimaryFinal.Height = 40
+            ptLblFinal.X = 530
+            ptLblFinal.Y = 63
 
         End If
 
@@ -123,63 +123,61 @@ Partial Public Class Form_Main
 
             tabSelect.TabPages.Add(selectPage)
 
-            Dim lbelFinLA As New Label
-            lbelFinLA.Location = ptLbelFinL
-            lbelFinLA.Size = szLblFinPr
-            lbelFinLA.BackColor = colorCB(0)
+            Dim lbSelPrimary As New Label
+            lbSelPrimary.Location = ptLblPrimary
+            lbSelPrimary.Size = szLblPrimaryFinal
+            lbSelPrimary.BackColor = colorCB(0)
 
             If blLandscape Then
-                lbelFinLA.Font = fontBigger
+                lbSelPrimary.Font = fontBigger
             Else
-                lbelFinLA.Font = fontMedium
+                lbSelPrimary.Font = fontMedium
             End If
             ' strPlan(0) is a CB_Primary index and strPlan(1) a CB_Final index, in the order
             ' strNowPlan is built above.
-            lbelFinLA.Text = cmbPrimary(CInt(strPlan(0))).strTeeth
+            lbSelPrimary.Text = cmbPrimary(CInt(strPlan(0))).strTeeth
 
-            tabSelect.TabPages(i).Controls.Add(lbelFinLA)
+            tabSelect.TabPages(i).Controls.Add(lbSelPrimary)
 
-            '''2-1
-            Dim lblFinL As New Label
-            lblFinL.Location = ptLbelPrL
-            lblFinL.Size = szLblFinPr
-            lblFinL.BackColor = colorCB(0)
-
-            If blLandscape Then
-                lblFinL.Font = fontBigger
-            Else
-                lblFinL.Font = fontMedium
-            End If
-            lblFinL.Text = cmbFinal(CInt(strPlan(1))).strTeeth
-            tabSelect.TabPages(i).Controls.Add(lblFinL)
-
-            '''2-2
-            Dim lbel7AL As New Label
-            lbel7AL.Location = ptLbel7T
-            lbel7AL.Size = szLbl1st2nd
-            lbel7AL.BackColor = colorPan(0)
+            Dim lbSelFinal As New Label
+            lbSelFinal.Location = ptLblFinal
+            lbSelFinal.Size = szLblPrimaryFinal
+            lbSelFinal.BackColor = colorCB(0)
 
             If blLandscape Then
-                lbel7AL.Font = fontBig
+                lbSelFinal.Font = fontBigger
             Else
-                lbel7AL.Font = fontSmall
+                lbSelFinal.Font = fontMedium
             End If
-            lbel7AL.Text = intShiftNe
-            tabSelect.TabPages(i).Controls.Add(lbel7AL)
+            lbSelFinal.Text = cmbFinal(CInt(strPlan(1))).strTeeth
+            tabSelect.TabPages(i).Controls.Add(lbSelFinal)
 
-            '''2-3
-            Dim lbel8AL As New Label
-            lbel8AL.Location = ptLbel8T
-            lbel8AL.Size = szLbl1st2nd
-            lbel8AL.BackColor = colorPan(0)
+           
+            Dim lbSelShiftNe As New Label
+            lbSelShiftNe.Location = ptLblShiftNe
+            lbSelShiftNe.Size = szLblShiftNeTyreL
+            lbSelShiftNe.BackColor = colorPan(0)
 
             If blLandscape Then
-                lbel8AL.Font = fontBig
+                lbSelShiftNe.Font = fontBig
             Else
-                lbel8AL.Font = fontSmall
+                lbSelShiftNe.Font = fontSmall
             End If
-            lbel8AL.Text = tbTyreL.Text
-            tabSelect.TabPages(i).Controls.Add(lbel8AL)
+            lbSelShiftNe.Text = intShiftNe
+            tabSelect.TabPages(i).Controls.Add(lbSelShiftNe)
+
+            Dim lbSelTyreL As New Label
+            lbSelTyreL.Location = ptLblTyreL
+            lbSelTyreL.Size = szLblShiftNeTyreL
+            lbSelTyreL.BackColor = colorPan(0)
+
+            If blLandscape Then
+                lbSelTyreL.Font = fontBig
+            Else
+                lbSelTyreL.Font = fontSmall
+            End If
+            lbSelTyreL.Text = tbTyreL.Text
+            tabSelect.TabPages(i).Controls.Add(lbSelTyreL)
 
             If blLandscape Then
                 ' This fills the strip from 526 to 640 on the right of the landscape page with the

@@ -511,7 +511,7 @@ Partial Public Class Form_Main
 
     Private Sub Slide_Combi()
         Dim i As Integer
-        Dim intTmp As Integer
+        Dim intGear As Integer
         Dim blDisp(5) As Boolean
 
         ' Each row of strComb starts with a gear number. Rows for gear 3 or 4 describe the shared
@@ -519,8 +519,8 @@ Partial Public Class Form_Main
         ' shared main label and columns 5 and 6 fill the counters. Other rows match column 1 and
         ' fill columns 2 and 3.
         For i = 0 To intMaxComb
-            intTmp = CInt(strComb(0, i))
-            If intTmp = 3 Or intTmp = 4 Then
+            intGear = CInt(strComb(0, i))
+            If intGear = 3 Or intGear = 4 Then
                 If CB_Gear(3).Text = strComb(1, i) And CB_Gear(4).Text = strComb(3, i) Then
                     lbMain(3).Text = strComb(4, i)
                     lbCounter(3).Text = strComb(5, i)
@@ -529,12 +529,12 @@ Partial Public Class Form_Main
                     blDisp(3) = True
                 End If
             Else
-                If CB_Gear(intTmp).Text = strComb(1, i) Then
-                    lbMain(intTmp).Text = strComb(2, i)
-                    lbCounter(intTmp).Text = strComb(3, i)
+                If CB_Gear(intGear).Text = strComb(1, i) Then
+                    lbMain(intGear).Text = strComb(2, i)
+                    lbCounter(intGear).Text = strComb(3, i)
                     ' blDisp is indexed by gear minus one; all six gears must find a matching row
                     ' before the panel is shown.
-                    blDisp(intTmp - 1) = True
+                    blDisp(intGear - 1) = True
                 End If
             End If
         Next
