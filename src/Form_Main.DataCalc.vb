@@ -342,17 +342,17 @@ Partial Public Class Form_Main
 
         Select Case intGear
             Case 1
-                Combis = cmbGear1.Clone()
+                Combis = cmbGear1
             Case 2
-                Combis = cmbGear2.Clone()
+                Combis = cmbGear2
             Case 3
-                Combis = cmbGear3.Clone()
+                Combis = cmbGear3
             Case 4
-                Combis = cmbGear4.Clone()
+                Combis = cmbGear4
             Case 5
-                Combis = cmbGear5.Clone()
+                Combis = cmbGear5
             Case Else
-                Combis = cmbGear6.Clone()
+                Combis = cmbGear6
         End Select
         ' The gear ratio is looked up through the reversed combo order.
         sngSelectSpeed = intShiftNe * sngTyreL * cmbPrimary(CB_Primary.SelectedIndex).dbValue * cmbFinal(CB_Final.SelectedIndex).dbValue * Combis(CB_Gear(intGear).Items.Count - CB_Gear(intGear).SelectedIndex - 1).dbValue * 0.06
@@ -436,8 +436,6 @@ Partial Public Class Form_Main
             sngWanted(i) = NUDs(i + 1).Value
         Next i
 
-        ReDim strSelected(0)
-
         k = 1
         ' Tolerance k starts at 1 and grows by 1 each pass until at least one combination is
         ' recorded. strSelected always keeps an empty last slot, so UBound 1 means one entry. It
@@ -452,17 +450,17 @@ Partial Public Class Form_Main
                         l = 0
                         Select Case m
                             Case 0
-                                Combis = cmbGear1.Clone
+                                Combis = cmbGear1
                             Case 1
-                                Combis = cmbGear2.Clone
+                                Combis = cmbGear2
                             Case 2
-                                Combis = cmbGear3.Clone
+                                Combis = cmbGear3
                             Case 3
-                                Combis = cmbGear4.Clone
+                                Combis = cmbGear4
                             Case 4
-                                Combis = cmbGear5.Clone
+                                Combis = cmbGear5
                             Case Else
-                                Combis = cmbGear6.Clone
+                                Combis = cmbGear6
                         End Select
                         For n = 0 To intMaxPlan - 1
                             ' Enabled candidates must be contiguous from index 0, because the

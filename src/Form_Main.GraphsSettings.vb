@@ -522,17 +522,11 @@ Partial Public Class Form_Main
 
 #Region "combi-file loadSub"
     Private Sub LoadCombi()
-        Dim myExePath As String
-        Dim Path As String
         Dim file_name As String
         Dim SR As StreamReader = Nothing
         Dim strLine As String
         Dim strFields() As String
         Dim ii, jj As Integer
-
-        myExePath = System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\")
-
-        Path = myExePath.Substring(0, myExePath.LastIndexOf("\"))
 
         file_name = strListPath & "\" & strMachine & ".cmb"
 

@@ -624,12 +624,11 @@ Handles mnuExit.Click
 
     Private Sub mnuVerInfo_Click(ByVal sender As Object, ByVal e As EventArgs) _
 Handles mnuVerInfo.Click
-        Dim result As DialogResult
         Dim formVer As New Form_Pref
 
         formVer.Text = mnuVerInfo.Text
 
-        result = formVer.ShowDialog()
+        formVer.ShowDialog()
 
         formVer.Dispose()
 
