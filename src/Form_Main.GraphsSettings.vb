@@ -133,7 +133,7 @@ Partial Public Class Form_Main
         End If
     End Sub
 
-    Private Sub pbselect_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PB_Graph.MouseUp
+    Private Sub pbSelect_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles PB_Graph.MouseUp
         blPressed = False
     End Sub
 

@@ -201,7 +201,7 @@ Partial Public Class Form_Main
             ' The graph and the plan picture share the same three mouse handlers.
             AddHandler pbSGraph.MouseMove, AddressOf pbSelect_MouseMove
             AddHandler pbSGraph.MouseDown, AddressOf pbSelect_MouseDown '20090527 Add
-            AddHandler pbSGraph.MouseUp, AddressOf pbselect_MouseUp '20090527 Add
+            AddHandler pbSGraph.MouseUp, AddressOf pbSelect_MouseUp '20090527 Add
 
             Dim pbSPlan As New PictureBox
             pbSPlan.Location = pointPbRight
@@ -212,7 +212,7 @@ Partial Public Class Form_Main
 
             AddHandler pbSPlan.MouseMove, AddressOf pbSelect_MouseMove
             AddHandler pbSPlan.MouseDown, AddressOf pbSelect_MouseDown
-            AddHandler pbSPlan.MouseUp, AddressOf pbselect_MouseUp
+            AddHandler pbSPlan.MouseUp, AddressOf pbSelect_MouseUp
 
             ' The chosen plan must be set before drawing, since both drawing calls use the current
             ' plan.
